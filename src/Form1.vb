@@ -13,7 +13,8 @@ Public Class Form1
             ' the Catch.
             Return Space(firstSpaces) & text & Space(spaces - firstSpaces - text.Length)
         Catch ex As Exception
-            Return CStr(MsgBox("Too much text on single line!" & vbNewLine & "create a new line!" & vbNewLine & "Max Line Length 66 chars" & vbNewLine & "Delete created folder and try again!"))
+            MsgBox("Too much text on single line!" & vbNewLine & "create a new line!" & vbNewLine & "Max Line Length 66 chars" & vbNewLine & "Delete created folder and try again!")
+            Return Space(spaces)
         End Try
     End Function
 
