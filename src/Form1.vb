@@ -21,7 +21,7 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim hold As String = ""
         Dim f As Integer
-        Dim color As StreamReader
+        Dim reader As StreamReader
         Dim openstream As String
         Dim protects As String
         Dim dater As String
@@ -32,13 +32,13 @@ Public Class Form1
         cracked = "(c) " & TextBox2.Text
 
         f = FreeFile()
-        color = New StreamReader("top.txt", System.Text.Encoding.Default)
+        reader = New StreamReader("top.txt", System.Text.Encoding.Default)
 
         ' ReadLine drops line endings, so vbNewLine puts them back.
-        Do While color.Peek <> -1
-            hold = hold & color.ReadLine & vbNewLine
+        Do While reader.Peek <> -1
+            hold = hold & reader.ReadLine & vbNewLine
         Loop
-        color.Close()
+        reader.Close()
 
         ' The version is added first, so the 35-character limit covers the name, " v" and the
         ' version.
@@ -53,12 +53,12 @@ Public Class Form1
             MsgBox("Max characters per line is 35,please shorten if possible")
         End If
 
-        color = New StreamReader("mid1.txt", System.Text.Encoding.Default)
+        reader = New StreamReader("mid1.txt", System.Text.Encoding.Default)
 
-        Do While color.Peek <> -1
-            hold = hold & color.ReadLine & vbNewLine
+        Do While reader.Peek <> -1
+            hold = hold & reader.ReadLine & vbNewLine
         Loop
-        color.Close()
+        reader.Close()
 
 
         If protects.Length <= 10 Then
@@ -89,12 +89,12 @@ Public Class Form1
         End If
 
 
-        color = New StreamReader("bottom.txt", System.Text.Encoding.Default)
+        reader = New StreamReader("bottom.txt", System.Text.Encoding.Default)
 
-        Do While color.Peek <> -1
-            hold = hold & color.ReadLine & vbNewLine
+        Do While reader.Peek <> -1
+            hold = hold & reader.ReadLine & vbNewLine
         Loop
-        color.Close()
+        reader.Close()
         ' Output mode creates or overwrites the file in the current directory.
         FileOpen(f, "TORLEDEX_ABOUT.nfo", OpenMode.Output)
         PrintLine(f, hold)
