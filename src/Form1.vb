@@ -22,13 +22,13 @@ Public Class Form1
         Dim hold As String = ""
         Dim f As Integer
         Dim reader As StreamReader
-        Dim openstream As String
+        Dim title As String
         Dim protects As String
-        Dim dater As String
+        Dim version As String
         Dim cracked As String
-        openstream = TextBox1.Text
+        title = TextBox1.Text
         protects = TextBox3.Text
-        dater = TextBox9.Text
+        version = TextBox9.Text
         cracked = "(c) " & TextBox2.Text
 
         f = FreeFile()
@@ -42,12 +42,12 @@ Public Class Form1
 
         ' The version is added first, so the 35-character limit covers the name, " v" and the
         ' version.
-        openstream = openstream & " v" & dater
+        title = title & " v" & version
 
         Dim thedate As String
         thedate = Format(Today, "dd/MM/yyyy")
-        If openstream.Length <= 35 Then
-            hold = hold & "        " & "²" & " ± " & CentralizeText(openstream, 35) & " Û Û" & vbNewLine
+        If title.Length <= 35 Then
+            hold = hold & "        " & "²" & " ± " & CentralizeText(title, 35) & " Û Û" & vbNewLine
             hold = hold & "        " & "Û" & " ² " & CentralizeText(cracked, 35) & " Û Û" & vbNewLine
         Else
             MsgBox("Max characters per line is 35,please shorten if possible")
