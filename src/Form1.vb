@@ -25,11 +25,11 @@ Public Class Form1
         Dim title As String
         Dim protects As String
         Dim version As String
-        Dim cracked As String
+        Dim copyright As String
         title = TextBox1.Text
         protects = TextBox3.Text
         version = TextBox9.Text
-        cracked = "(c) " & TextBox2.Text
+        copyright = "(c) " & TextBox2.Text
 
         f = FreeFile()
         reader = New StreamReader("top.txt", System.Text.Encoding.Default)
@@ -48,7 +48,7 @@ Public Class Form1
         thedate = Format(Today, "dd/MM/yyyy")
         If title.Length <= 35 Then
             hold = hold & "        " & "²" & " ± " & CentralizeText(title, 35) & " Û Û" & vbNewLine
-            hold = hold & "        " & "Û" & " ² " & CentralizeText(cracked, 35) & " Û Û" & vbNewLine
+            hold = hold & "        " & "Û" & " ² " & CentralizeText(copyright, 35) & " Û Û" & vbNewLine
         Else
             MsgBox("Max characters per line is 35,please shorten if possible")
         End If
